@@ -18,7 +18,7 @@ namespace AxBARCODESCANXLib {
     [AxHost.ClsidAttribute(@"{1fd9c2ba-2685-4b8c-a372-79283f933e51}")]
     [DesignTimeVisibleAttribute(true)]
     [DefaultEvent(@"Decoded")]
-    public class AxBarcodeScanX : System.Windows.Forms.AxHost {
+    public partial class AxBarcodeScanX : System.Windows.Forms.AxHost {
         
         /// <summary>
         /// Null until AttachInterfaces has run. Every public member checks it first, so nothing
@@ -80,8 +80,8 @@ namespace AxBARCODESCANXLib {
                 if ((ocx == null)) {
                     throw new InvalidActiveXStateException("Picture", AxHost.ActiveXInvokeKind.PropertyGet);
                 }
-                // The control hands back a COM picture, and the base class converts it to a
-                // System.Drawing.Image on every get. Each read therefore yields a converted image
+                // The control hands back a COM picture, and GetPictureFromIPicture converts it to
+                // a System.Drawing.Image on every get. Each read therefore yields a converted image
                 // rather than a cached field.
                 return ((System.Drawing.Image)(GetPictureFromIPicture(ocx.Picture)));
             }
@@ -627,8 +627,8 @@ namespace AxBARCODESCANXLib {
     public class _DBarcodeScanXEvents_KeyPressEvent {
         
         /// <summary>
-        /// keyAscii is a 16-bit character code. This event receives it after the change has been
-        /// made, so altering the field does not change the key the control sees.
+        /// keyAscii is a 16-bit character code. A handler may change or zero it, and the control
+        /// sees the new value once the event returns.
         /// </summary>
         public short keyAscii;
         
@@ -782,4 +782,69 @@ namespace AxBARCODESCANXLib {
     /// </summary>
     /// <param name="sender">The source of the event.</param><param name="e">A _DBarcodeScanXEvents_PaintEvent that contains the event data.</param>
     public delegate void _DBarcodeScanXEvents_PaintEventHandler(object sender, _DBarcodeScanXEvents_PaintEvent e);
+    
+    /// <summary>
+    /// The sink that the control's events reach. Each call is handed on to the wrapper's RaiseOn
+    /// method with its event-args class; a key that a handler changes goes back to the control.
+    /// </summary>
+    [System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
+    public class AxBarcodeScanXEventMulticaster : BARCODESCANXLib._DBarcodeScanXEvents {
+        
+        private AxBarcodeScanX parent;
+        
+        public AxBarcodeScanXEventMulticaster(AxBarcodeScanX parent) {
+            this.parent = parent;
+        }
+        
+        public virtual void Decoded(int barcodeType, string barcodeData, int x, int y, int w, int h) {
+            _DBarcodeScanXEvents_DecodedEvent decodedEvent = new _DBarcodeScanXEvents_DecodedEvent(barcodeType, barcodeData, x, y, w, h);
+            this.parent.RaiseOnDecoded(this.parent, decodedEvent);
+        }
+        
+        public virtual void Click() {
+            this.parent.RaiseOnClickEvent(this.parent, EventArgs.Empty);
+        }
+        
+        public virtual void DblClick() {
+            this.parent.RaiseOnDblClick(this.parent, EventArgs.Empty);
+        }
+        
+        public virtual void KeyDown(ref short keyCode, short shift) {
+            _DBarcodeScanXEvents_KeyDownEvent keydownEvent = new _DBarcodeScanXEvents_KeyDownEvent(keyCode, shift);
+            this.parent.RaiseOnKeyDownEvent(this.parent, keydownEvent);
+            keyCode = keydownEvent.keyCode;
+        }
+        
+        public virtual void KeyPress(ref short keyAscii) {
+            _DBarcodeScanXEvents_KeyPressEvent keypressEvent = new _DBarcodeScanXEvents_KeyPressEvent(keyAscii);
+            this.parent.RaiseOnKeyPressEvent(this.parent, keypressEvent);
+            keyAscii = keypressEvent.keyAscii;
+        }
+        
+        public virtual void KeyUp(ref short keyCode, short shift) {
+            _DBarcodeScanXEvents_KeyUpEvent keyupEvent = new _DBarcodeScanXEvents_KeyUpEvent(keyCode, shift);
+            this.parent.RaiseOnKeyUpEvent(this.parent, keyupEvent);
+            keyCode = keyupEvent.keyCode;
+        }
+        
+        public virtual void MouseDown(short button, short shift, int x, int y) {
+            _DBarcodeScanXEvents_MouseDownEvent mousedownEvent = new _DBarcodeScanXEvents_MouseDownEvent(button, shift, x, y);
+            this.parent.RaiseOnMouseDownEvent(this.parent, mousedownEvent);
+        }
+        
+        public virtual void MouseMove(short button, short shift, int x, int y) {
+            _DBarcodeScanXEvents_MouseMoveEvent mousemoveEvent = new _DBarcodeScanXEvents_MouseMoveEvent(button, shift, x, y);
+            this.parent.RaiseOnMouseMoveEvent(this.parent, mousemoveEvent);
+        }
+        
+        public virtual void MouseUp(short button, short shift, int x, int y) {
+            _DBarcodeScanXEvents_MouseUpEvent mouseupEvent = new _DBarcodeScanXEvents_MouseUpEvent(button, shift, x, y);
+            this.parent.RaiseOnMouseUpEvent(this.parent, mouseupEvent);
+        }
+        
+        public virtual void Paint(int hDC) {
+            _DBarcodeScanXEvents_PaintEvent paintEvent = new _DBarcodeScanXEvents_PaintEvent(hDC);
+            this.parent.RaiseOnPaintEvent(this.parent, paintEvent);
+        }
+    }
 }

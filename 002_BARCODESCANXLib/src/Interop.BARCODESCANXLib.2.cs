@@ -76,6 +76,20 @@ namespace BARCODESCANXLib
         [DispId(10)]
         int Load([In][MarshalAs(UnmanagedType.BStr)] string Filename);
 
+        /// <summary>
+        /// The loaded image as an OLE picture; the wrapper converts it to and from
+        /// System.Drawing.Image.
+        /// </summary>
+        [DispId(11)]
+        [ComAliasName("stdole.StdPicture")]
+        stdole.StdPicture Picture
+        {
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            get;
+            [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
+            set;
+        }
+
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(12)]
         void Denoise();
@@ -168,6 +182,25 @@ namespace BARCODESCANXLib
         [MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.InternalCall)]
         [DispId(2)]
         void Paint([In] int hDC);
+    }
+
+    /// <summary>
+    /// The coclass interface: the control's methods together with its events.
+    /// </summary>
+    [ComImport]
+    [Guid("52833A96-6391-436F-87AA-9F603260018E")]
+    [CoClass(typeof(BarcodeScanXClass))]
+    public interface BarcodeScanX : _DBarcodeScanX, _DBarcodeScanXEvents_Event
+    {
+    }
+
+    /// <summary>
+    /// The managed event interface of the coclass; the control wrapper subscribes through its own
+    /// event sink instead, so no member is declared here.
+    /// </summary>
+    [ComVisible(false)]
+    public interface _DBarcodeScanXEvents_Event
+    {
     }
 
     /// <summary>

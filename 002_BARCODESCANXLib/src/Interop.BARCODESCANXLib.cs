@@ -220,6 +220,15 @@ namespace BARCODESCANXLib {
         [System.Runtime.InteropServices.DispIdAttribute(10)]
         public virtual extern int Load([System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string Filename);
         
+        [System.Runtime.InteropServices.DispIdAttribute(11)]
+        [System.Runtime.InteropServices.ComAliasNameAttribute("stdole.StdPicture")]
+        public virtual extern stdole.StdPicture Picture {
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            get;
+            [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
+            set;
+        }
+        
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         [System.Runtime.InteropServices.DispIdAttribute(12)]
         public virtual extern void Denoise();
