@@ -257,8 +257,8 @@ namespace BarcodeScanXStub {
             using (Bitmap part = source.Clone(region, PixelFormat.Format32bppArgb)) {
                 results = reader.DecodeMultiple(part) ?? new Result[0];
             }
-            foreach (Result result in results) {
-                if (raise && sink != null) {
+            if (raise && sink != null) {
+                foreach (Result result in results) {
                     int left = (int)result.ResultPoints.Min(p => p.X), top = (int)result.ResultPoints.Min(p => p.Y);
                     int right = (int)Math.Ceiling(result.ResultPoints.Max(p => p.X)), bottom = (int)Math.Ceiling(result.ResultPoints.Max(p => p.Y));
                     sink.Decoded((int)result.BarcodeFormat, result.Text, region.X + left, region.Y + top, right - left, bottom - top);
