@@ -1,6 +1,6 @@
 Public Class Form1
     ''' <summary>
-    ''' Holds 101 results, indices 0 to 100; ac counts the filled slots and is the next free index.
+    ''' Holds the results, 101 slots at first and more when a scan finds more; ac counts the filled slots and is the next free index.
     ''' </summary>
     Private a(100) As Obj
     Private ac&
@@ -23,6 +23,7 @@ Public Class Form1
 
     Private Sub s_Decoded(ByVal sender As Object, ByVal e As AxBARCODESCANXLib._DBarcodeScanXEvents_DecodedEvent) Handles s.Decoded
         log.Text &= vbNewLine & "decoded: " & e.barcodeData
+        If ac > UBound(a) Then ReDim Preserve a(ac)
         a(ac).x = e.x
         a(ac).y = e.y
         a(ac).w = e.w

@@ -5,7 +5,7 @@ Module Program
 
     <STAThread>
     Function Main() As Integer
-        Run("Form1 loads test.png and Decode logs each barcode; a second Decode refills from slot 0",
+        Run("Form1 loads test.png and Decode logs each barcode; a second Decode refills from slot 0 and keeps more than 101",
             Sub()
                 Using form As New bcscanx.Form1()
                     form.Show()
@@ -21,6 +21,12 @@ Module Program
                     Dim count = GetType(bcscanx.Form1).GetField("ac", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
                     Check(count = 2, count & " slots filled")
                     Check(lines.Contains("decoded: " & slots(0).str) AndAlso slots(0).w > 0 AndAlso slots(0).h > 0, "slot 0 holds a result")
+                    Dim sink = CType(GetType(AxBARCODESCANXLib.AxBarcodeScanX).GetField("eventMulticaster", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(scanner), BARCODESCANXLib._DBarcodeScanXEvents)
+                    For i = 1 To 101
+                        sink.Decoded(0, "code " & i, i, i, 10, 10)
+                    Next
+                    slots = GetType(bcscanx.Form1).GetField("a", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+                    Check(slots(102).str = "code 101", "a scan of more than 101 codes keeps them all")
                 End Using
             End Sub)
         Run("the form's control decodes the PDF417 of test.png",
