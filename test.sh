@@ -3,10 +3,10 @@
 # (where Form1 finds test.png) and prints the total.
 set -e
 cd "$(dirname "$0")"
-for project in 003_bcscanx/src/bcscanx.vbproj tests/AxBarcodeScanX.Tests tests/bcscanx.Tests; do
+for project in bcscanx/src/bcscanx.vbproj tests/AxBarcodeScanX.Tests tests/bcscanx.Tests; do
     dotnet build "$project" -nologo -v q
 done
-cd 003_bcscanx/src/bin/Debug/net48
+cd bcscanx/src/bin/Debug/net48
 passed=0 failed=0 status=0
 for tests in AxBarcodeScanX.Tests bcscanx.Tests; do
     output=$(timeout 600 xvfb-run -a mono "../../../../../tests/$tests/bin/Debug/net48/$tests.exe") || status=1

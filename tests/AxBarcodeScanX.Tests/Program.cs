@@ -1,5 +1,5 @@
 // Tests of the wrapper, its interop types and the control behind it, run from the program's
-// folder (003_bcscanx/src/bin/Debug/net48) so that test.png lies at ..\..\..\test.png.
+// folder (bcscanx/src/bin/Debug/net48) so that test.png lies at ..\..\..\test.png.
 namespace AxBarcodeScanX.Tests {
     using System;
     using System.Collections.Generic;

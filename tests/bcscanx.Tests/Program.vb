@@ -1,4 +1,4 @@
-' Tests of Form1's jobs, run from the program's folder (003_bcscanx/src/bin/Debug/net48) so
+' Tests of Form1's jobs, run from the program's folder (bcscanx/src/bin/Debug/net48) so
 ' that Form1_Load finds test.png at ..\..\..\test.png, as when the program starts.
 Module Program
     Private passed, failed As Integer
