@@ -38,9 +38,9 @@ namespace BARCODESCANXLib {
         /// Each handler below does nothing when its delegate field is null, so an event with no
         /// subscriber is dropped silently instead of throwing back into the control.
         /// </summary>
-        public void Decoded(int a, string b, int c, int d, int e, int f) {
+        public void Decoded(int BarcodeType, string BarcodeData, int X, int Y, int W, int H) {
             if ((this.m_DecodedDelegate != null)) {
-                this.m_DecodedDelegate(a, b, c, d, e, f);
+                this.m_DecodedDelegate(BarcodeType, BarcodeData, X, Y, W, H);
                 return;
             }
         }
@@ -63,9 +63,9 @@ namespace BARCODESCANXLib {
         /// The key code is passed by reference, so a handler can change it or zero it and the
         /// control sees the new value once the call returns.
         /// </summary>
-        public void KeyDown(ref short a, short b) {
+        public void KeyDown(ref short KeyCode, short Shift) {
             if ((this.m_KeyDownDelegate != null)) {
-                this.m_KeyDownDelegate(ref a, b);
+                this.m_KeyDownDelegate(ref KeyCode, Shift);
                 return;
             }
         }
@@ -74,44 +74,44 @@ namespace BARCODESCANXLib {
         /// The character is passed by reference, so a handler can replace it or zero it before the
         /// control goes on.
         /// </summary>
-        public void KeyPress(ref short a) {
+        public void KeyPress(ref short KeyAscii) {
             if ((this.m_KeyPressDelegate != null)) {
-                this.m_KeyPressDelegate(ref a);
+                this.m_KeyPressDelegate(ref KeyAscii);
                 return;
             }
         }
         
-        public void KeyUp(ref short a, short b) {
+        public void KeyUp(ref short KeyCode, short Shift) {
             if ((this.m_KeyUpDelegate != null)) {
-                this.m_KeyUpDelegate(ref a, b);
+                this.m_KeyUpDelegate(ref KeyCode, Shift);
                 return;
             }
         }
         
-        public void MouseDown(short a, short b, int c, int d) {
+        public void MouseDown(short Button, short Shift, int X, int Y) {
             if ((this.m_MouseDownDelegate != null)) {
-                this.m_MouseDownDelegate(a, b, c, d);
+                this.m_MouseDownDelegate(Button, Shift, X, Y);
                 return;
             }
         }
         
-        public void MouseMove(short a, short b, int c, int d) {
+        public void MouseMove(short Button, short Shift, int X, int Y) {
             if ((this.m_MouseMoveDelegate != null)) {
-                this.m_MouseMoveDelegate(a, b, c, d);
+                this.m_MouseMoveDelegate(Button, Shift, X, Y);
                 return;
             }
         }
         
-        public void MouseUp(short a, short b, int c, int d) {
+        public void MouseUp(short Button, short Shift, int X, int Y) {
             if ((this.m_MouseUpDelegate != null)) {
-                this.m_MouseUpDelegate(a, b, c, d);
+                this.m_MouseUpDelegate(Button, Shift, X, Y);
                 return;
             }
         }
         
-        public void Paint(int a) {
+        public void Paint(int hDC) {
             if ((this.m_PaintDelegate != null)) {
-                this.m_PaintDelegate(a);
+                this.m_PaintDelegate(hDC);
                 return;
             }
         }
