@@ -73,7 +73,7 @@ namespace AxBARCODESCANXLib {
         /// not written into the form's generated code.
         /// </summary>
         [DispId(11)]
-        [ComAliasNameAttribute("stdole." + @"StdPicture")]
+        [ComAliasNameAttribute("stdole.StdPicture")]
         [DesignerSerializationVisibilityAttribute(DesignerSerializationVisibility.Hidden)]
         public virtual System.Drawing.Image Picture {
             get {
@@ -83,7 +83,7 @@ namespace AxBARCODESCANXLib {
                 // The control hands back a COM picture, and GetPictureFromIPicture converts it to
                 // a System.Drawing.Image on every get. Each read therefore yields a converted image
                 // rather than a cached field.
-                return ((System.Drawing.Image)(GetPictureFromIPicture(ocx.Picture)));
+                return GetPictureFromIPicture(ocx.Picture);
             }
             set {
                 if ((ocx == null)) {
@@ -244,13 +244,9 @@ namespace AxBARCODESCANXLib {
             if ((ocx == null)) {
                 throw new InvalidActiveXStateException("ScanImage", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            // This assignment is overwritten at once by the call below, so default(string) is
-            // never returned.
-            string ret = default(string);
             // The result string comes straight from the control. Its format, and the value when
             // nothing is found, are set by the control.
-            ret = ocx.ScanImage(filename);
-            return ret;
+            return ocx.ScanImage(filename);
         }
         
         /// <summary>
@@ -291,10 +287,7 @@ namespace AxBARCODESCANXLib {
             if ((ocx == null)) {
                 throw new InvalidActiveXStateException("ImageWidth", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            // The value is replaced by the control's result before it is returned.
-            int ret = default(int);
-            ret = ocx.ImageWidth();
-            return ret;
+            return ocx.ImageWidth();
         }
         
         /// <summary>
@@ -304,9 +297,7 @@ namespace AxBARCODESCANXLib {
             if ((ocx == null)) {
                 throw new InvalidActiveXStateException("ImageHeight", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int ret = default(int);
-            ret = ocx.ImageHeight();
-            return ret;
+            return ocx.ImageHeight();
         }
         
         /// <summary>
@@ -350,12 +341,10 @@ namespace AxBARCODESCANXLib {
             if ((ocx == null)) {
                 throw new InvalidActiveXStateException("Scan", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string ret = default(string);
             // Scans the image that is currently loaded, which may already have been changed by
             // Rotate, Crop, Threshold and the other edits. The order of the edit calls therefore
             // affects what is decoded.
-            ret = ocx.Scan();
-            return ret;
+            return ocx.Scan();
         }
         
         /// <summary>
@@ -365,11 +354,9 @@ namespace AxBARCODESCANXLib {
             if ((ocx == null)) {
                 throw new InvalidActiveXStateException("Load", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int ret = default(int);
             // Returns the control's own status code and does not throw on a failed load. Check the
             // value before scanning.
-            ret = ocx.Load(filename);
-            return ret;
+            return ocx.Load(filename);
         }
         
         /// <summary>
@@ -423,9 +410,7 @@ namespace AxBARCODESCANXLib {
             if ((ocx == null)) {
                 throw new InvalidActiveXStateException("ScanQRCode", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string ret = default(string);
-            ret = ocx.ScanQRCode();
-            return ret;
+            return ocx.ScanQRCode();
         }
         
         /// <summary>
@@ -435,9 +420,7 @@ namespace AxBARCODESCANXLib {
             if ((ocx == null)) {
                 throw new InvalidActiveXStateException("ScanPDF417", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            string ret = default(string);
-            ret = ocx.ScanPDF417();
-            return ret;
+            return ocx.ScanPDF417();
         }
         
         /// <summary>
