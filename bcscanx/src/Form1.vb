@@ -1,12 +1,12 @@
 Public Class Form1
     ''' <summary>
-    ''' Holds the results, 101 slots at first and more when a scan finds more; ac counts the filled slots and is the next free index.
+    ''' Holds the results, 101 slots at first and more when a scan finds more; resultCount counts the filled slots and is the next free index.
     ''' </summary>
-    Private a(100) As Obj
-    Private ac&
-    Structure Obj
+    Private results(100) As BarcodeResult
+    Private resultCount&
+    Structure BarcodeResult
         Dim x, y, w, h As Long
-        Dim str As String
+        Dim barcodeData As String
     End Structure
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -16,20 +16,20 @@ Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Restart at slot 0 so this scan's results overwrite the previous ones.
-        ac = 0
+        resultCount = 0
         Dim result = s.Scan
         s.Refresh()
     End Sub
 
     Private Sub s_Decoded(ByVal sender As Object, ByVal e As AxBARCODESCANXLib._DBarcodeScanXEvents_DecodedEvent) Handles s.Decoded
         log.Text &= vbNewLine & "decoded: " & e.barcodeData
-        If ac > UBound(a) Then ReDim Preserve a(ac)
-        a(ac).x = e.x
-        a(ac).y = e.y
-        a(ac).w = e.w
-        a(ac).h = e.h
-        a(ac).str = e.barcodeData
-        ac += 1
+        If resultCount > UBound(results) Then ReDim Preserve results(resultCount)
+        results(resultCount).x = e.x
+        results(resultCount).y = e.y
+        results(resultCount).w = e.w
+        results(resultCount).h = e.h
+        results(resultCount).barcodeData = e.barcodeData
+        resultCount += 1
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -17,17 +17,17 @@ Module Program
                     Dim lines = form.Controls("log").Text.Split({vbNewLine}, StringSplitOptions.RemoveEmptyEntries)
                     Check(lines.Length = 2 AndAlso lines.All(Function(l) l.StartsWith("decoded: ") AndAlso l.Length > 9), "log: " & String.Join("|", lines))
                     decodeButton.PerformClick()
-                    Dim slotsField = GetType(bcscanx.Form1).GetField("a", BindingFlags.Instance Or BindingFlags.NonPublic)
+                    Dim slotsField = GetType(bcscanx.Form1).GetField("results", BindingFlags.Instance Or BindingFlags.NonPublic)
                     Dim slots = slotsField.GetValue(form)
-                    Dim count = GetType(bcscanx.Form1).GetField("ac", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
+                    Dim count = GetType(bcscanx.Form1).GetField("resultCount", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(form)
                     Check(count = 2, count & " slots filled")
-                    Check(lines.Contains("decoded: " & slots(0).str) AndAlso slots(0).w > 0 AndAlso slots(0).h > 0, "slot 0 holds a result")
+                    Check(lines.Contains("decoded: " & slots(0).barcodeData) AndAlso slots(0).w > 0 AndAlso slots(0).h > 0, "slot 0 holds a result")
                     Dim sink = CType(GetType(AxBARCODESCANXLib.AxBarcodeScanX).GetField("eventMulticaster", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(scanner), BARCODESCANXLib._DBarcodeScanXEvents)
                     For i = 1 To 101
                         sink.Decoded(0, "code " & i, i, i, 10, 10)
                     Next
                     slots = slotsField.GetValue(form)
-                    Check(slots(102).str = "code 101", "a scan of more than 101 codes keeps them all")
+                    Check(slots(102).barcodeData = "code 101", "a scan of more than 101 codes keeps them all")
                 End Using
             End Sub)
         Run("the form's control decodes the PDF417 of test.png",
