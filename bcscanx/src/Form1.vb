@@ -17,7 +17,7 @@ Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Restart at slot 0 so this scan's results overwrite the previous ones.
         resultCount = 0
-        Dim result = s.Scan
+        s.Scan()
         s.Refresh()
     End Sub
 
