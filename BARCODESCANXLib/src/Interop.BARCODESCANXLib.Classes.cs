@@ -145,7 +145,7 @@ namespace BARCODESCANXLib {
     [System.Runtime.InteropServices.ComSourceInterfacesAttribute("BARCODESCANXLib._DBarcodeScanXEvents\0\0")]
     [System.Runtime.InteropServices.GuidAttribute("1FD9C2BA-2685-4B8C-A372-79283F933E51")]
     [System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)(38)))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(38)]
     public class BarcodeScanXClass : _DBarcodeScanX, BarcodeScanX, _DBarcodeScanXEvents_Event {
         /// <summary>
         /// Every member is an extern internal call with PreserveSig, so it goes straight to the COM
